@@ -108,7 +108,8 @@ Module Modulo
                 frmPrincipal.DataGridView1.Columns(4).DefaultCellStyle.Format = "N2"
                 frmPrincipal.DataGridView1.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 frmPrincipal.DataGridView1.Columns(4).Width = 7
-                frmPrincipal.DataGridView1.Columns(5).Width = 3
+                ' Mono refuses a width under MinimumWidth (5) where .NET takes it.
+                frmPrincipal.DataGridView1.Columns(5).Width = 5
                 frmPrincipal.DataGridView1.Columns(6).HeaderText = "Precio de Costo"
                 frmPrincipal.DataGridView1.Columns(6).DefaultCellStyle.Format = "N2"
                 frmPrincipal.DataGridView1.Columns(6).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight

@@ -34,7 +34,7 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Private Sub DataGridView1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataGridView1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.Click
         Try
             If DataGridView1.RowCount > 0 Then
                 Call AccionGrilla()
@@ -47,7 +47,7 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Private Sub ptbImagen_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ptbImagen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ptbImagen.Click
         Try
             ' The zoom form shows the same Image object that ptbImagen holds, not a copy.
             frmImagen.ptbImagen.Image = ptbImagen.Image
@@ -57,7 +57,7 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Private Sub ActualizarBasesToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ActualizarBasesToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActualizarBasesToolStripMenuItem.Click
         If MessageBox.Show("¿Está de acuerdo en seguir adelante?, El proceso puede durar unos segundos...", "Va a Descargar la última Versión de Articulos disponibles...", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             ActualizacionXFTP()
         End If
@@ -115,15 +115,15 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Private Sub ClientesToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ClientesToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClientesToolStripMenuItem.Click
         frmDatosUsuario.ShowDialog()
     End Sub
 
-    Private Sub DescPorMarcaToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DescPorMarcaToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DescPorMarcaToolStripMenuItem.Click
 
     End Sub
 
-    Private Sub DataGridView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataGridView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.DoubleClick
         Try
             If DataGridView1.RowCount > 0 Then
                 Call AccionGrilla()
@@ -261,7 +261,7 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Private Sub btnSalirSistema_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnSalirSistema_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSalirSistema.Click
 
         If MessageBox.Show("¿Está de acuerdo?", "Cerrar Catalogo Mimerel", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.ServiceNotification) = DialogResult.Yes Then
             Me.Close()
@@ -382,7 +382,7 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Private Sub PedidosEnviadosToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PedidosEnviadosToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PedidosEnviadosToolStripMenuItem.Click
         Try
             Process.Start("C:\Encendido Mimerel\Encendido Mimerel\pedidos\")
         Catch ex As Exception

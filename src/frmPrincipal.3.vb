@@ -3,7 +3,7 @@ Imports System.Data.OleDb
 Partial Public Class frmPrincipal
     Inherits System.Windows.Forms.Form
 
-    Private Sub ActualizarDatosLocalToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ActualizarDatosLocalToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ActualizarDatosLocalToolStripMenuItem.Click
         Try
             ' The timer and DoEvents let the progress bar show before the file copy blocks the UI
             ' thread.
@@ -41,7 +41,7 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
         ProgressBar1.Style = ProgressBarStyle.Marquee
         ' Value cycles 0 to 10 and back to 0 on each tick.
         If Me.ProgressBar1.Value = 10 Then
@@ -52,7 +52,7 @@ Partial Public Class frmPrincipal
         ProgressBar1.Refresh()
     End Sub
 
-    Private Sub DataGridView1_DataError(sender As System.Object, e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Private Sub DataGridView1_DataError(sender As System.Object, e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DataGridView1.DataError
         Try
 
         Catch ex As Exception
@@ -60,7 +60,7 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Private Sub DataGridView1_KeyUp(sender As System.Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub DataGridView1_KeyUp(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyUp
         Try
             If DataGridView1.RowCount > 0 Then
                 AccionGrilla()
@@ -73,7 +73,7 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Private Sub DataGridView1_CellFormatting(sender As System.Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs)
+    Private Sub DataGridView1_CellFormatting(sender As System.Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles DataGridView1.CellFormatting
         ' Column 7 is shown large and bold. Columns 8 and up are painted white on white, which
         ' hides their text while keeping the columns in the grid.
         If e.ColumnIndex = 7 Then
@@ -92,7 +92,7 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Private Sub btnDescargaimg_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnDescargaimg_Click(sender As System.Object, e As System.EventArgs) Handles btnDescargaimg.Click
         Dim Pos_X As Integer
         ' The Y of the current cell address is the row index used for every cell read below.
         Pos_X = DataGridView1.CurrentCellAddress.Y
@@ -116,7 +116,7 @@ Partial Public Class frmPrincipal
 
     End Sub
 
-    Private Sub btnTXT_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnTXT_Click(sender As System.Object, e As System.EventArgs) Handles btnTXT.Click
         Try
             If MessageBox.Show("¿Está de acuerdo en seguir adelante?, El proceso puede durar unos segundos...", "Se va a generar un archivo de Articulos...", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 ' The button stays disabled and PictureBox2 visible while the text file is built.
@@ -509,7 +509,7 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Private Sub btnActualizar_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnActualizar_Click(sender As System.Object, e As System.EventArgs) Handles btnActualizar.Click
 
         If MessageBox.Show("¿Está de acuerdo en seguir adelante?, El proceso puede durar unos segundos...", "Va a Descargar la última Versión de Articulos disponibles...", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             ActualizacionXFTP()

@@ -14,7 +14,7 @@ Partial Public Class frmPrincipal
             ProgressBar1.Visible = True
             procesado = DescargaArchivo(ini_arch_ftp, "C:\Encendido Mimerel\Encendido Mimerel\Descargas\" + ini_arch_ftp, ini_usu_ftp, ini_pass_ftp, ini_ruta_ftp)
             If procesado = True Then
-                Diagnostics.Process.Start("C:\Encendido Mimerel\Encendido Mimerel\Descargas\" + ini_arch_ftp, "Update")
+                Process.Start("C:\Encendido Mimerel\Encendido Mimerel\Descargas\" + ini_arch_ftp, "Update")
                 If MessageBox.Show("¿Desea seguir adelante?...", "Actualizacion Masiva", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     If IO.File.Exists(ini_ruta_base_descarga) Then
                         Dim actualizado As Boolean
@@ -365,7 +365,7 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Private Sub WwwlorsavelcomarToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub WwwlorsavelcomarToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WwwlorsavelcomarToolStripMenuItem1.Click
         Process.Start("http://www.vendor.example")
     End Sub
     Private Sub LeerConfig()

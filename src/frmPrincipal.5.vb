@@ -6,7 +6,7 @@ Partial Public Class frmPrincipal
     ''' lblPP and txtSugerido are visible in both branches, so the suggested price always stays on
     ''' screen.
     ''' </summary>
-    Private Sub CheckBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.Click
         If Me.CheckBox1.Checked Then
             Me.lblPL.Visible = True
             Me.lblD1.Visible = True
@@ -44,7 +44,7 @@ Partial Public Class frmPrincipal
         End If
     End Sub
 
-    Private Sub txtCoincidencia_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtCoincidencia_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCoincidencia.KeyPress
         If e.KeyChar = Convert.ToChar(Keys.Return) Then
             Try
                 Call consultas_Relacionales()
@@ -57,7 +57,7 @@ Partial Public Class frmPrincipal
         End If
     End Sub
 
-    Private Sub ConfPorFamiliaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ConfPorFamiliaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConfPorFamiliaToolStripMenuItem.Click
         ' Pending window messages are processed before the modal dialog blocks this form.
         System.Windows.Forms.Application.DoEvents()
         frmConfFamilia.ShowDialog()
@@ -129,17 +129,17 @@ Partial Public Class frmPrincipal
         End Try
     End Function
 
-    Private Sub btnCatalogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCatalogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCatalogo.Click
         gbCatalogo.Visible = True
         gbPedidos.Visible = False
     End Sub
 
-    Private Sub btnCarrito_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCarrito_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCarrito.Click
         gbCatalogo.Visible = False
         gbPedidos.Visible = True
     End Sub
 
-    Private Sub btnUsuario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUsuario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUsuario.Click
         frmDatosUsuario.Show()
 
     End Sub
@@ -160,7 +160,7 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Private Sub cmbFamilias_SelectedIndexChanged(sender As Object, e As System.EventArgs)
+    Private Sub cmbFamilias_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles cmbFamilias.SelectedIndexChanged
         Try
             ' No query runs while band_Carga is set. The text "System.Data.DataRowView" is what a
             ' bound ComboBox shows before its display member applies, so that text is skipped too.
@@ -204,54 +204,54 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Private Sub btnCatalogo_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnCatalogo_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnCatalogo.MouseMove
         ' Every mouse move loads a new image from a fixed path, so the icon files must exist
         ' there. BN is the hover icon and BG the normal one.
         btnCatalogo.Image = Image.FromFile("C:\Encendido Mimerel\Encendido Mimerel\Iconos\2-PantallaPrinc-BN.ico")
         btnCatalogo.Refresh()
     End Sub
 
-    Private Sub btnCatalogo_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnCatalogo_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCatalogo.MouseLeave
         btnCatalogo.Image = Image.FromFile("C:\Encendido Mimerel\Encendido Mimerel\Iconos\1-PantallaPrinc-BG.ico")
         btnCatalogo.Refresh()
     End Sub
 
-    Private Sub btnCarrito_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnCarrito_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnCarrito.MouseMove
         btnCarrito.Image = Image.FromFile("C:\Encendido Mimerel\Encendido Mimerel\Iconos\2-Carrito-BN.ico")
         btnCarrito.Refresh()
     End Sub
 
-    Private Sub btnCarrito_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnCarrito_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCarrito.MouseLeave
         btnCarrito.Image = Image.FromFile("C:\Encendido Mimerel\Encendido Mimerel\Iconos\1-Carrito-BG.ico")
         btnCarrito.Refresh()
     End Sub
 
-    Private Sub btnActualizar_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnActualizar_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnActualizar.MouseMove
         btnActualizar.Image = Image.FromFile("C:\Encendido Mimerel\Encendido Mimerel\Iconos\2-Actualizador-BN.ico")
         btnActualizar.Refresh()
     End Sub
 
-    Private Sub btnActualizar_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnActualizar_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnActualizar.MouseLeave
         btnActualizar.Image = Image.FromFile("C:\Encendido Mimerel\Encendido Mimerel\Iconos\1-Actualizador-BG.ico")
         btnActualizar.Refresh()
     End Sub
 
-    Private Sub btnTXT_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnTXT_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnTXT.MouseMove
         btnTXT.Image = Image.FromFile("C:\Encendido Mimerel\Encendido Mimerel\Iconos\2-Descargas-BN.ico")
         btnTXT.Refresh()
     End Sub
 
-    Private Sub btnTXT_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnTXT_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnTXT.MouseLeave
         btnTXT.Image = Image.FromFile("C:\Encendido Mimerel\Encendido Mimerel\Iconos\1-Descargas-BG.ico")
         btnTXT.Refresh()
     End Sub
 
-    Private Sub btnUsuario_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnUsuario_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnUsuario.MouseMove
         btnUsuario.Image = Image.FromFile("C:\Encendido Mimerel\Encendido Mimerel\Iconos\2-DatoCliente-BN.ico")
         btnUsuario.Refresh()
     End Sub
 
-    Private Sub btnUsuario_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnUsuario_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUsuario.MouseLeave
         btnUsuario.Image = Image.FromFile("C:\Encendido Mimerel\Encendido Mimerel\Iconos\1-DatoCliente-BG.ico")
         btnUsuario.Refresh()
     End Sub
