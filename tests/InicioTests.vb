@@ -17,3 +17,28 @@ Public Class InicioTests
         Assert.Empty(Mensajes)
     End Sub
 End Class
+
+''' <summary>
+''' Sin Config.ini avisa y abre igual; un catálogo que falta no se crea al conectarse (como Jet).
+''' </summary>
+Public Class InicioSinArchivosTests
+    Inherits Prueba
+
+    <Fact>
+    Public Sub SinConfigAvisaYLaVentanaAbre()
+        File.Delete(Base & "Config.ini")
+        Abrir()
+
+        Assert.StartsWith("No se encuentra el archivo de Configuración.", Mensajes(0))
+        Assert.True(Principal.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub UnCatalogoQueFaltaNoSeCrea()
+        File.Delete(Catalogo)
+        Abrir()
+
+        Assert.Contains("No se pudo encontrar el archivo", Mensajes.Single())
+        Assert.False(File.Exists(Catalogo))
+    End Sub
+End Class
