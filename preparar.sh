@@ -14,7 +14,7 @@ cat "$raiz/src/Datos/catalogo.sql" "$raiz/stubs/datos/muestra.sql" | sqlite3 "$(
 for f in "$raiz"/src/Iconos/*.ico; do cp "$f" "$E\\Iconos\\$(basename "$f")"; done
 for f in "$raiz"/src/imagenes/*; do cp "$f" "$E\\imagenes\\$(basename "$f")"; done
 cp "$raiz/stubs/datos/foto.jpg" "$E\\imagenes\\FOTOS\\NGK\\BU-1001.jpg"
-mkdir -p "$E\\pedidos\\" correo ftp
+mkdir -p "$E\\pedidos\\" ftp
 # The FTP server offers the newer sample catalogue under ArchFTP's name, dated as its articles.
 cat "$raiz/src/Datos/catalogo.sql" "$raiz/stubs/datos/muestra.sql" "$raiz/stubs/datos/actualizacion.sql" | sqlite3 "ftp/$(valor ArchFTP)"
 touch -d 2026-12-01 "ftp/$(valor ArchFTP)"

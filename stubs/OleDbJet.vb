@@ -165,7 +165,8 @@ Namespace Global.System.Data.OleDb
                 _lector.GetValues(valores)
                 filas.Add(valores)
             End While
-            For i As Integer = 0 To _lector.FieldCount - 1
+            For columna As Integer = 0 To _lector.FieldCount - 1
+                Dim i As Integer = columna
                 Dim tipos = filas.Select(Function(f) f(i)).Where(Function(v) Not IsDBNull(v)).Select(Function(v) v.GetType()).Distinct().ToList()
                 Dim tipo As Type = GetType(Object)
                 If tipos.Count = 1 Then

@@ -126,7 +126,7 @@ Public MustInherit Class Prueba
             If f.GetType() IsNot GetType(Form) AndAlso f.GetType().Name <> "MessageBoxForm" Then Continue For
             _atendidos.Add(f)
             Dim texto As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-            Mensajes.Add(If(texto Is Nothing, f.Text, CStr(texto.GetValue(f))))
+            If texto IsNot Nothing Then Mensajes.Add(CStr(texto.GetValue(f)))
             Dim respuesta As String = If(_respuestas.Count > 0, _respuestas.Dequeue(), "OK")
             Dim entrada As TextBox = f.Controls.OfType(Of TextBox)().FirstOrDefault()
             If entrada IsNot Nothing Then
