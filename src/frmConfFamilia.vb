@@ -224,6 +224,8 @@ Public Class frmConfFamilia
             Dim ds As New DataSet
             da.Fill(ds)
 
+            ' Mono fails to bind a new table while the columns size to their displayed cells.
+            DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             DataGridView1.DataSource = ds.Tables(0)
             DataGridView1.Refresh()
             DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.DisplayedCells

@@ -115,6 +115,8 @@ Public Class frmDatosUsuario
                         Else
                             GrabarUsuario(txtCodCliente.Text.Trim, txtCuitCliente.Text.Trim, txtEmail.Text.Trim, txtBenef.Text.Trim)
                             BandGrabo = True
+                            ' The row now exists, so the next save updates it.
+                            AccionDatosUsu = 1
                         End If
                         Cargar_Usuario()
                     Else
