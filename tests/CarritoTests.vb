@@ -73,7 +73,8 @@ Public Class CarritoTests
         Assert.Contains("BU-1001", texto)
         Assert.Contains("CA-3001", texto)
         Assert.DoesNotContain("Observacion", texto)
-        Assert.Empty(Mensajes.Where(Function(m) m.StartsWith("No se puede")))
+        Assert.Empty(Mensajes)
+        Assert.Equal({Path.GetFullPath(pdf)}, Abiertos())
     End Sub
 
     <Fact>

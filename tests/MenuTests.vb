@@ -10,6 +10,7 @@ Public Class MenuTests
         Principal.PedidosEnviadosToolStripMenuItem.PerformClick()
         Principal.WwwlorsavelcomarToolStripMenuItem1.PerformClick()
         Assert.Empty(Mensajes)
+        Assert.Equal({Path.GetFullPath(Programa & "pedidos\"), "http://www.vendor.example"}, Abiertos())
 
         Responder("Sí")
         Principal.btnSalirSistema.PerformClick()

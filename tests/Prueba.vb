@@ -28,6 +28,7 @@ Public MustInherit Class Prueba
     Private ReadOnly _servidores As New List(Of Diagnostics.Process)
     Private ReadOnly _reloj As New Timer With {.Interval = 50}
     Private ReadOnly _anterior As String = Directory.GetCurrentDirectory()
+    Private ReadOnly _path As String = Environment.GetEnvironmentVariable("PATH")
 
     Protected Sub New()
         Dim raiz As String = AppDomain.CurrentDomain.BaseDirectory
@@ -36,6 +37,11 @@ Public MustInherit Class Prueba
         End While
         Diagnostics.Process.Start("bash", Path.Combine(raiz, "preparar.sh") & " " & Carpeta).WaitForExit()
         Directory.SetCurrentDirectory(Carpeta)
+        ' El xdg-open del escritorio se reemplaza por uno que anota lo que recibe en abiertos.txt.
+        Directory.CreateDirectory("visor")
+        File.WriteAllText("visor/xdg-open", "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & Carpeta & "/abiertos.txt'" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x visor/xdg-open").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", Carpeta & "/visor:" & _path)
         File.WriteAllText(Base & "Config.ini", File.ReadAllText(Base & "Config.ini").Replace("Port=2525", "Port=" & PuertoCorreo).Replace(":2121", ":" & PuertoFtp))
         AddHandler _reloj.Tick, AddressOf Contestar
         _reloj.Start()
@@ -54,6 +60,14 @@ Public MustInherit Class Prueba
         Principal.Show()
         Application.DoEvents()
     End Sub
+
+    ''' <summary>
+    ''' Lo que el programa entregó a xdg-open para abrirlo.
+    ''' </summary>
+    Protected Function Abiertos() As String()
+        Threading.Thread.Sleep(300)
+        Return If(File.Exists("abiertos.txt"), File.ReadAllLines("abiertos.txt"), {})
+    End Function
 
     Protected Sub Responder(ParamArray respuestas As String())
         For Each r As String In respuestas
@@ -159,6 +173,7 @@ Public MustInherit Class Prueba
             servidor.WaitForExit()
         Next
         Directory.SetCurrentDirectory(_anterior)
+        Environment.SetEnvironmentVariable("PATH", _path)
         Directory.Delete(Carpeta, True)
     End Sub
 End Class
