@@ -12,6 +12,8 @@ Public Class InicioTests
         Assert.Equal({"Todas las Fábricas", "BOBINAS", "BUJIAS", "CABLES DE BUJIA", "DISTRIBUIDORES"}, Principal.cmbFamilias.Items.Cast(Of Object)().Select(Function(i) i.ToString()))
         Assert.Equal("Actualizado al  02/11/2026", Principal.lblFechaAct.Text)
         Assert.Equal(0, Principal.gridPedidos.RowCount)
+        ' Sin servidor FTP no hay aviso de actualización ni error.
+        Assert.False(Principal.lblAlertaUpdate.Visible)
         ' Sin usuario guardado se abre el formulario de datos del usuario.
         Assert.True(Encendido_Mimerel.My.MyProject.Forms.frmDatosUsuario.Visible)
         Assert.Empty(Mensajes)
