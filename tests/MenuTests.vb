@@ -10,7 +10,7 @@ Public Class MenuTests
         Principal.PedidosEnviadosToolStripMenuItem.PerformClick()
         Principal.WwwlorsavelcomarToolStripMenuItem1.PerformClick()
         Assert.Empty(Mensajes)
-        Assert.Equal({Path.GetFullPath(Programa & "pedidos\"), "http://www.vendor.example"}, Abiertos())
+        Assert.Equal({Path.GetFullPath(Programa & "pedidos\"), "http://www.vendor.example"}.OrderBy(Function(a) a), Abiertos().OrderBy(Function(a) a))
 
         Responder("Sí")
         Principal.btnSalirSistema.PerformClick()

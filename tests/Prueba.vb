@@ -174,6 +174,14 @@ Public MustInherit Class Prueba
         Next
         Directory.SetCurrentDirectory(_anterior)
         Environment.SetEnvironmentVariable("PATH", _path)
-        Directory.Delete(Carpeta, True)
+        ' Un xdg-open que no se espera puede escribir todavía en la carpeta.
+        For intento As Integer = 1 To 20
+            Try
+                Directory.Delete(Carpeta, True)
+                Exit For
+            Catch ex As IOException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
     End Sub
 End Class
