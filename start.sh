@@ -7,7 +7,7 @@ cd "$(dirname "$0")"
 dotnet build src/EncendidoMimerel.vbproj -nologo -v q
 [ -d work ] || ./preparar.sh work
 cd work
-valor() { sed -n "s/^$1=//p" 'C:\Encendido Mimerel\Config.ini' | tr -d '\r'; }
+valor() { sed -n "s/^$1=//p" 'C:\Encendido Mimerel\Config.ini' 2>/dev/null | tr -d '\r' || true; }
 ftp=$(valor RutaFTP)
 /usr/bin/python3 -m aiosmtpd -n -l "$(valor Host):$(valor Port)" -c aiosmtpd.handlers.Mailbox correo & smtp_pid=$!
 /usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p "${ftp##*:}" -d ftp -u "$(valor UsuFTP)" -P "$(valor PassFTP)" >/dev/null 2>&1 & ftp_pid=$!
