@@ -255,6 +255,8 @@ Module Modulo
             End If
         Catch ex As Exception
             If cnnU.State = ConnectionState.Open Then cnnU.Close()
+            frmPrincipal.txtBeneficio.Text = ""
+            frmPrincipal.txtIva.Text = ""
             Application.DoEvents()
         Finally
             cmBeneFami.Dispose()
@@ -431,7 +433,7 @@ Module Modulo
             frmPrincipal.gridPedidos.DataSource = ds.Tables(0)
             frmPrincipal.gridPedidos.Refresh()
             Dim Total As Double = 0
-            If frmPrincipal.gridPedidos.RowCount > 1 Then
+            If frmPrincipal.gridPedidos.RowCount > 0 Then
                 For i As Integer = 0 To frmPrincipal.gridPedidos.Rows.Count - 1
                     Total = Total + Convert.ToDouble(frmPrincipal.gridPedidos.Rows(i).Cells(7).Value.ToString())
                 Next
@@ -493,6 +495,7 @@ Module Modulo
             frmPrincipal.PictureBox4.Visible = False
             frmPrincipal.DataGridView1.Enabled = True
             frmPrincipal.btnActualizarP.Enabled = True
+            MessageBox.Show("Error dentro de 'Update_Precios_Gral': " & ex.Message.ToString, "Alerta", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Public Sub Update_Precios()
@@ -514,7 +517,7 @@ Module Modulo
             frmPrincipal.txtmsjupdateprecio.Visible = False
             frmPrincipal.PictureBox4.Visible = False
             frmPrincipal.PictureBox4.Refresh()
-            Throw New Exception(", dentro de 'Update_Precios': " & ex.InnerException.ToString & " - " & ex.Message.ToString)
+            Throw New Exception(", dentro de 'Update_Precios': " & If(ex.InnerException Is Nothing, "", ex.InnerException.ToString) & " - " & ex.Message.ToString)
         End Try
     End Sub
     Private Function Obtener_CLRECA_PList(ByVal IDU As String) As String
@@ -534,6 +537,8 @@ Module Modulo
             Dim exis_usu = dr1.Read
             If exis_usu = True Then
                 US_CLRECA = dr1.Item("CLRECA").ToString
+            Else
+                US_CLRECA = ""
             End If
             dr1.Close()
             If cnn.State = ConnectionState.Open Then cnn.Close()
@@ -566,7 +571,7 @@ Module Modulo
             If cnn.State = ConnectionState.Open Then cnn.Close()
         Catch ex As Exception
             If cnn.State = ConnectionState.Open Then cnn.Close()
-            Throw New Exception(", dentro de 'Update_PrecioLista': " & ex.InnerException.ToString & " - " & ex.Message.ToString)
+            Throw New Exception(", dentro de 'Update_PrecioLista': " & If(ex.InnerException Is Nothing, "", ex.InnerException.ToString) & " - " & ex.Message.ToString)
         Finally
             cm_Update_PrecioLista.Dispose()
         End Try
@@ -582,14 +587,13 @@ Module Modulo
         Dim ds As New DataSet
         Try
             dap.Fill(ds)
+            cm_Update_PrecioCosto.Connection = cnn
+            cm_Update_PrecioCosto.CommandType = CommandType.Text
+            query_PrecioCosto = "update articulo set arpre1=arpre0,ardd=0"
+            cm_Update_PrecioCosto.CommandText = query_PrecioCosto
+            System.Windows.Forms.Application.DoEvents()
+            cm_Update_PrecioCosto.ExecuteNonQuery()
             If ds.Tables(0).Rows.Count > 0 Then
-                cm_Update_PrecioCosto.Connection = cnn
-                cm_Update_PrecioCosto.CommandType = CommandType.Text
-                query_PrecioCosto = "update articulo set arpre1=arpre0,ardd=0"
-                cm_Update_PrecioCosto.CommandText = query_PrecioCosto
-                System.Windows.Forms.Application.DoEvents()
-                cm_Update_PrecioCosto.ExecuteNonQuery()
-
                 query_PrecioCosto = "update articulo as up  inner join descuent as d on up.arflia=d.desflia set up.arpre1=format(up.arpre0-(up.arpre0*d.desdesc/100),'Fixed'),up.ardd=d.desdesc where d.desclie=?"
                 cm_Update_PrecioCosto.CommandText = query_PrecioCosto
                 cm_Update_PrecioCosto.Parameters.AddWithValue("@desclie", US_CODI.ToString)
@@ -599,7 +603,7 @@ Module Modulo
             If cnn.State = ConnectionState.Open Then cnn.Close()
         Catch ex As Exception
             If cnn.State = ConnectionState.Open Then cnn.Close()
-            Throw New Exception(", dentro de 'Update_PrecioCosto': " & ex.InnerException.ToString & " - " & ex.Message.ToString)
+            Throw New Exception(", dentro de 'Update_PrecioCosto': " & If(ex.InnerException Is Nothing, "", ex.InnerException.ToString) & " - " & ex.Message.ToString)
         Finally
             cm_Update_PrecioCosto.Dispose()
             ds.Dispose()
@@ -626,7 +630,7 @@ Module Modulo
             If cnn.State = ConnectionState.Open Then cnn.Close()
         Catch ex As Exception
             If cnn.State = ConnectionState.Open Then cnn.Close()
-            Throw New Exception(", dentro de 'Update_PrecioSug': " & ex.InnerException.ToString & " - " & ex.Message.ToString)
+            Throw New Exception(", dentro de 'Update_PrecioSug': " & If(ex.InnerException Is Nothing, "", ex.InnerException.ToString) & " - " & ex.Message.ToString)
         Finally
             cm_Update_PrecioSug.Dispose()
         End Try
@@ -646,7 +650,7 @@ Module Modulo
             cm1.Parameters.AddWithValue("@desflia", idflia)
             dr1 = cm1.ExecuteReader
             Dim exis_usu = dr1.Read
-            If exis_usu = True Then US_DESTOTA = dr1.Item("DESDESC").ToString
+            If exis_usu = True Then US_DESTOTA = dr1.Item("DESDESC").ToString Else US_DESTOTA = ""
             dr1.Close()
             If Not US_DESTOTA = "" Then
                 retorno = US_DESTOTA
@@ -668,7 +672,7 @@ Module Modulo
             cm1.CommandText = QueryUpdate
             cm1.ExecuteNonQuery()
         Catch ex As Exception
-            Throw New Exception(", dentro de 'EjecutarQuery': " & ex.InnerException.ToString & " - " & ex.Message.ToString)
+            Throw New Exception(", dentro de 'EjecutarQuery': " & If(ex.InnerException Is Nothing, "", ex.InnerException.ToString) & " - " & ex.Message.ToString)
         Finally
             cm1.Dispose()
         End Try

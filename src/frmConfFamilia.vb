@@ -308,7 +308,7 @@ Public Class frmConfFamilia
             If DataGridView1.RowCount > 1 Then
                 If txtbgral.Text.Trim <> "" And txtiva.Text.Trim <> "" Then
                     If IsNumeric(txtbgral.Text) = True And IsNumeric(txtiva.Text) = True Then
-                        query = "UPDATE FAMILIAS SET FABEN1=" & txtbgral.Text & ",FAIVA=" & txtiva.Text
+                        query = "UPDATE FAMILIAS SET FABEN1='" & txtbgral.Text & "',FAIVA='" & txtiva.Text & "'"
                         UpdateFamilias(query)
                     ElseIf IsNumeric(txtbgral.Text) = True Then
                         MessageBox.Show("El iva debe ser numerico", _
@@ -322,7 +322,7 @@ Public Class frmConfFamilia
                 Else
                     If txtbgral.Text.Trim <> "" Then
                         If IsNumeric(txtbgral.Text) = True Then
-                            query = "UPDATE FAMILIAS SET FABEN1=" & txtbgral.Text
+                            query = "UPDATE FAMILIAS SET FABEN1='" & txtbgral.Text & "'"
                             UpdateFamilias(query)
                         Else
                             MessageBox.Show("El beneficio debe ser numerico", _
@@ -332,7 +332,7 @@ Public Class frmConfFamilia
                     End If
                     If txtiva.Text.Trim <> "" Then
                         If IsNumeric(txtiva.Text) = True Then
-                            query = "UPDATE FAMILIAS SET FAIVA=" & txtiva.Text
+                            query = "UPDATE FAMILIAS SET FAIVA='" & txtiva.Text & "'"
                             UpdateFamilias(query)
                         Else
                             MessageBox.Show("El iva debe ser numerico", _

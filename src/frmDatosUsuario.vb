@@ -36,6 +36,9 @@ Public Class frmDatosUsuario
                         ' CUIT stays locked until the code is found. The chain is code, then CUIT,
                         ' then email, benefit and save.
                         txtCuitCliente.Enabled = False
+                        txtEmail.Enabled = False
+                        txtBenef.Enabled = False
+                        btnGrabar.Enabled = False
                     Else
                         txtCodCliente.BackColor = Color.White
                         txtCuitCliente.Enabled = True
@@ -153,7 +156,7 @@ Public Class frmDatosUsuario
                 Me.Close()
             End If
         Catch exx As Exception
-            MessageBox.Show("Error al querer Salir " & exx.InnerException.ToString & " - " & exx.Message.ToString)
+            MessageBox.Show("Error al querer Salir " & If(exx.InnerException Is Nothing, "", exx.InnerException.ToString) & " - " & exx.Message.ToString)
         Finally
             ' This runs in Finally, so prices refresh on every Salir click after a save, even when
             ' the user answers No and stays on the form.
@@ -221,6 +224,7 @@ Public Class frmDatosUsuario
             cnnU.Close()
             Return ban
         Catch ex As Exception
+            If cnnU.State = ConnectionState.Open Then cnnU.Close()
             Return False
         Finally
             iC.Dispose()
@@ -282,6 +286,7 @@ Public Class frmDatosUsuario
             cnnU.Close()
             iDr.Close()
         Catch ex As Exception
+            If cnnU.State = ConnectionState.Open Then cnnU.Close()
             Throw New Exception(", error durante 'CargarDatos': " & ex.Message.ToString)
         Finally
             iC.Dispose()

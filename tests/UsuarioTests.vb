@@ -38,6 +38,11 @@ Public Class UsuarioTests
 
         Escribir(Datos.txtCuitCliente, "30712345678")
         Assert.True(Datos.btnGrabar.Enabled)
+
+        ' Un código cambiado por otro desconocido vuelve a cerrar la grabación.
+        Escribir(Datos.txtCodCliente, "9999")
+        Assert.False(Datos.btnGrabar.Enabled)
+        Assert.False(Datos.txtBenef.Enabled)
     End Sub
 
     <Fact>
@@ -66,6 +71,25 @@ Public Class UsuarioTests
         Dim fila = Function(codigo As String) Principal.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(f) f.Cells(1).Value.ToString() = codigo)
         Assert.Equal({1050.0, 10.0, 945.0, 1228.5}, {4, 5, 6, 7}.Select(Function(c) CDbl(fila("BU-1001").Cells(c).Value)))
         Assert.Equal({10290.0, 0.0, 10290.0, 13377.0}, {4, 5, 6, 7}.Select(Function(c) CDbl(fila("CA-3001").Cells(c).Value)))
+
+        ' Otro cliente, sin recargo ni descuentos: el costo vuelve al precio de lista nuevo.
+        Datos.Show()
+        Escribir(Datos.txtCodCliente, "1002")
+        Escribir(Datos.txtCuitCliente, "30798765432")
+        Datos.btnGrabar.PerformClick()
+        Datos.btnSalir.PerformClick()
+        Application.DoEvents()
+        Assert.Equal({1000.0, 0.0, 1000.0, 1300.0}, {4, 5, 6, 7}.Select(Function(c) CDbl(fila("BU-1001").Cells(c).Value)))
+    End Sub
+
+    <Fact>
+    Public Sub UnRecalculoDePreciosQueFallaMuestraSuCausa()
+        Abrir()
+        Identificarse()
+        Datos.btnGrabar.PerformClick()
+        File.Delete(Catalogo)
+        Datos.btnSalir.PerformClick()
+        Assert.Contains("No se pudo encontrar el archivo", Mensajes.Last())
     End Sub
 
     <Fact>
@@ -87,5 +111,11 @@ Public Class UsuarioTests
         familias.txtbgral.Text = "mucho"
         familias.btnGrabar.PerformClick()
         Assert.Equal("El beneficio debe ser numerico", Mensajes.Last())
+
+        ' La carga general con coma decimal, como la grilla.
+        familias.txtbgral.Text = "10,5"
+        familias.txtiva.Text = "21"
+        familias.btnGrabar.PerformClick()
+        Assert.Equal({"10,5 21"}, Consultar(Usuario, "SELECT DISTINCT FABEN1 || ' ' || FAIVA AS f FROM FAMILIAS").Rows.Cast(Of DataRow)().Select(Function(f) f("f").ToString()))
     End Sub
 End Class
