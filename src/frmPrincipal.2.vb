@@ -187,9 +187,8 @@ Partial Public Class frmPrincipal
                 If cnnU.State = ConnectionState.Open Then
                     cnnU.Close()
                 End If
-                ' Any error during the lookup returns False, so the caller goes on to insert the
-                ' article.
-                Return _resultado
+                ' An error during the lookup reaches the caller, which then inserts nothing.
+                Throw New Exception(",Error dentro de 'ExisteArticuloPedido'" & ex.Message.ToString)
             End Try
         End Using
     End Function
@@ -270,6 +269,7 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub btnExportarCarro_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExportarCarro.Click
+        Dim fs As FileStream = Nothing
         Try
             If gridPedidos.RowCount > 0 Then
                 btnExportarCarro.Enabled = False
@@ -280,7 +280,7 @@ Partial Public Class frmPrincipal
                 ' Indicamos donde vamos a guardar el documento
                 Dim dra As String = "C:\Encendido Mimerel\Encendido Mimerel\pedidos\Preimpreso " & Modulo.US_CODI & " " & Replace(Replace(DateTime.Now.ToString, "/", "-"), ":", "") & ".pdf" ' Escribimos la ruta en la que queremos guardar el pdf
                 ' FileMode.Create overwrites an existing file of the same name without asking.
-                Dim fs As New FileStream(dra, FileMode.Create, FileAccess.Write, FileShare.ReadWrite)
+                fs = New FileStream(dra, FileMode.Create, FileAccess.Write, FileShare.ReadWrite)
                 PdfWriter.GetInstance(doc, fs)
 
                 ' Abrimos el documento
@@ -301,6 +301,7 @@ Partial Public Class frmPrincipal
                 MessageBox.Show("No hay registros", "Peticion denegada", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
+            If fs IsNot Nothing Then fs.Close()
             Label2.Visible = False
             Label2.Refresh()
             btnExportarCarro.Enabled = True
@@ -310,6 +311,7 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub btnPedirCarro_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPedirCarro.Click
+        Dim fs As FileStream = Nothing
         Try
             Application.DoEvents()
             If gridPedidos.RowCount > 0 Then
@@ -322,7 +324,7 @@ Partial Public Class frmPrincipal
                 Dim doc As New Document(PageSize.A4, 10, 10, 10, 10)
                 ' Indicamos donde vamos a guardar el documento
                 Dim dra As String = "C:\Encendido Mimerel\Encendido Mimerel\pedidos\Remito " & Modulo.US_CODI & " " & Replace(Replace(DateTime.Now.ToString, "/", "-"), ":", "") & ".pdf" ' Escribimos la ruta en la que queremos guardar el pdf
-                Dim fs As New FileStream(dra, FileMode.Create, FileAccess.Write, FileShare.ReadWrite)
+                fs = New FileStream(dra, FileMode.Create, FileAccess.Write, FileShare.ReadWrite)
                 PdfWriter.GetInstance(doc, fs)
 
                 ' Abrimos el documento
@@ -373,6 +375,7 @@ Partial Public Class frmPrincipal
                 MessageBox.Show("No hay registros", "Peticion denegada", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
+            If fs IsNot Nothing Then fs.Close()
             PictureBox1.Visible = False
             Label2.Visible = False
             Label2.Refresh()

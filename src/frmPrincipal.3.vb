@@ -73,11 +73,13 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
+    Private ReadOnly FuentePrecioSugerido As New Font("Arial", 13, FontStyle.Bold)
+
     Private Sub DataGridView1_CellFormatting(sender As System.Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles DataGridView1.CellFormatting
         ' Column 7 is shown large and bold. Columns 8 and up are painted white on white, which
         ' hides their text while keeping the columns in the grid.
         If e.ColumnIndex = 7 Then
-            e.CellStyle.Font = New Font("Arial", 13, FontStyle.Bold)
+            e.CellStyle.Font = FuentePrecioSugerido
         ElseIf e.ColumnIndex >= 8 Then
             e.CellStyle.ForeColor = Color.White
             e.CellStyle.BackColor = Color.White
@@ -137,7 +139,7 @@ Partial Public Class frmPrincipal
 
     ''' <summary>
     ''' Streams the FTP file in 2 KB blocks until Read returns 0. FileMode.Create truncates any
-    ''' existing file at NewFileName. Any failure returns False.
+    ''' existing file at NewFileName. Any failure closes that file and returns False.
     ''' </summary>
     Private Function DescargaArchivo(Filename As String, NewFileName As String, UserNameFtp As String, _
                          PassFTP As String, URI As String) As Boolean
@@ -146,6 +148,7 @@ Partial Public Class frmPrincipal
         Application.DoEvents()
         ftpReq.Credentials = New System.Net.NetworkCredential(UserNameFtp, PassFTP)
         ftpReq.Method = System.Net.WebRequestMethods.Ftp.DownloadFile
+        Dim fs As System.IO.FileStream = Nothing
 
         Try
             Application.DoEvents()
@@ -153,7 +156,7 @@ Partial Public Class frmPrincipal
             DirectCast(ftpReq.GetResponse(), System.Net.FtpWebResponse)
             Dim ftpStream As System.IO.Stream = ftpResp.GetResponseStream
             Application.DoEvents()
-            Dim fs As New System.IO.FileStream(NewFileName, System.IO.FileMode.Create)
+            fs = New System.IO.FileStream(NewFileName, System.IO.FileMode.Create)
             Dim buffer(2047) As Byte
             Dim ret As Integer = 0
             'do while for write the buffer
@@ -173,6 +176,7 @@ Partial Public Class frmPrincipal
             ftpResp.Close()
             Return True
         Catch ex As Exception
+            If fs IsNot Nothing Then fs.Close()
             Return False
         End Try
     End Function
@@ -198,8 +202,7 @@ Partial Public Class frmPrincipal
     End Function
 
     ''' <summary>
-    ''' Every process whose name equals Application.ProductName is ended, with no exclusion of the
-    ''' calling one.
+    ''' Every process whose name equals Application.ProductName is ended, except the calling one.
     ''' </summary>
     Private Sub DetectarAplicacion()
         Try
@@ -209,7 +212,7 @@ Partial Public Class frmPrincipal
             pListado = Process.GetProcesses
             For Each pActual In pListado
                 If Not pActual Is Nothing Then
-                    If pActual.ProcessName = Application.ProductName Then
+                    If pActual.ProcessName = Application.ProductName And pActual.Id <> System.Diagnostics.Process.GetCurrentProcess.Id Then
                         pActual.Kill()
                     End If
                 End If

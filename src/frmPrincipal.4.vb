@@ -6,7 +6,8 @@ Partial Public Class frmPrincipal
     Inherits System.Windows.Forms.Form
 
     Private Sub ActualizacionXFTP()
-        Dim proceso_masivo As New System.Threading.Thread(AddressOf funcion_inicial_carrito)
+        ' The worker hands the cart reload to the window's thread, the only one that may touch its controls.
+        Dim proceso_masivo As New System.Threading.Thread(Sub() BeginInvoke(New MethodInvoker(AddressOf funcion_inicial_carrito)))
         Dim procesado As Boolean
         Try
             Application.DoEvents()
@@ -80,7 +81,7 @@ Partial Public Class frmPrincipal
         Try
             Dim ds As DataSet
             Dim row As DataRow
-            Dim txt As Object
+            Dim txt As Object = Nothing
             '/*--------------------------------------------------------*/
             Try
                 ConectarDBArti()
@@ -121,6 +122,7 @@ Partial Public Class frmPrincipal
                 If cnn.State = ConnectionState.Open Then
                     cnn.Close()
                 End If
+                If txt IsNot Nothing Then txt.Close()
                 Throw New Exception(", dentro de 'PasarArti_a_TXT': " + ex.Message.ToString())
             End Try
 
@@ -372,9 +374,10 @@ Partial Public Class frmPrincipal
         Dim info As String
         Dim datosFtp As String
         Dim largo As Long
+        Dim sr As StreamReader = Nothing
         Try
             If System.IO.File.Exists("C:\Encendido Mimerel\Config.ini") Then
-                Dim sr As New StreamReader("C:\Encendido Mimerel\Config.ini")
+                sr = New StreamReader("C:\Encendido Mimerel\Config.ini")
                 info = sr.ReadLine
                 If Mid(info, 1, 6) = "Emisor" Then
                     largo = info.Length()
@@ -443,6 +446,7 @@ Partial Public Class frmPrincipal
 
 
         Catch ex As Exception
+            If sr IsNot Nothing Then sr.Close()
             Throw New Exception("Error dentro del proceso 'LeerConfig': " + ex.Message.ToString())
         End Try
     End Sub

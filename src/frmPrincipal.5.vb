@@ -290,7 +290,7 @@ Partial Public Class frmPrincipal
         If Exportar_ADO_Excel(var_path, var_sql, var_name_xls) = True Then
             'Abrimos el archivo recien exportado.
             If System.IO.File.Exists(var_name_xls) Then
-                Process.Start(var_name_xls, "Abriendo Archivo")
+                Process.Start(var_name_xls)
 
             End If
         End If
@@ -379,7 +379,8 @@ Partial Public Class frmPrincipal
 
         ' The workbook is saved before it is closed and Excel is quit, so the caller can check
         ' that the file exists.
-        oWB.saveAs(sOutputPathXLS)
+        ' 56 is xlExcel8, the format that the .xls name promises.
+        oWB.saveAs(sOutputPathXLS, 56)
         oWB.Close
 
         oWS = Nothing

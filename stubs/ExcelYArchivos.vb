@@ -42,7 +42,7 @@ Public Class ExcelLibro
         Return _hoja
     End Function
 
-    Public Sub SaveAs(ByVal archivo As String)
+    Public Sub SaveAs(ByVal archivo As String, Optional ByVal formato As Integer = 0)
         Dim lineas = _hoja.Filas.Select(Function(fila) String.Join(vbTab, fila.Select(Function(v) Convert.ToString(v))))
         File.WriteAllLines(archivo, lineas)
     End Sub

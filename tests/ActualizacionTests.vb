@@ -30,8 +30,17 @@ Public Class ActualizacionTests
         Assert.Equal("No se Pudo descargar el archivo de Actualizacion", Mensajes.Last())
 
         File.Move("ftp/otro.mdb", _servido)
+        ' El carrito se recarga en el hilo de la ventana, el único que puede tocar sus controles.
+        Dim hilos As New List(Of Integer)
+        AddHandler Principal.gridPedidos.DataSourceChanged, Sub() hilos.Add(Threading.Thread.CurrentThread.ManagedThreadId)
         Responder("Sí", "Sí")
         Principal.ActualizarBasesToolStripMenuItem.PerformClick()
+        For intento As Integer = 1 To 50
+            If hilos.Count > 0 Then Exit For
+            Threading.Thread.Sleep(20)
+            Application.DoEvents()
+        Next
+        Assert.Equal({Threading.Thread.CurrentThread.ManagedThreadId}, hilos)
         Assert.Equal(File.ReadAllBytes(_servido), File.ReadAllBytes(Descargado))
         Assert.Equal(13, Principal.DataGridView1.RowCount)
         Assert.Equal("Actualizado al  01/12/2026", Principal.lblFechaAct.Text)
