@@ -198,10 +198,10 @@ Module Modulo
 
     End Sub
     Private Sub TraerDatosExtras(ByVal NumFila As Integer)
-        Dim idx, idxx, idxxx As String
-        idx = frmPrincipal.DataGridView1.Rows(NumFila).Cells(1).Value.ToString 'cod
-        idxx = frmPrincipal.DataGridView1.Rows(NumFila).Cells(2).Value.ToString 'descripcion
-        idxxx = frmPrincipal.DataGridView1.Rows(NumFila).Cells(3).Value.ToString 'modelo
+        Dim codigo, descripcion, modelo As String
+        codigo = frmPrincipal.DataGridView1.Rows(NumFila).Cells(1).Value.ToString
+        descripcion = frmPrincipal.DataGridView1.Rows(NumFila).Cells(2).Value.ToString
+        modelo = frmPrincipal.DataGridView1.Rows(NumFila).Cells(3).Value.ToString
         Dim cm1 As New OleDbCommand
         Dim dr1 As OleDbDataReader
         Dim consulta1 As String = "select arubic1, arobse from articulo where arterc=? and ardesc=? and armode=?"
@@ -210,9 +210,9 @@ Module Modulo
             cm1.Connection = cnn
             cm1.CommandType = CommandType.Text
             cm1.CommandText = consulta1
-            cm1.Parameters.AddWithValue("@arterc", idx)
-            cm1.Parameters.AddWithValue("@ardesc", idxx)
-            cm1.Parameters.AddWithValue("@armode", idxxx)
+            cm1.Parameters.AddWithValue("@arterc", codigo)
+            cm1.Parameters.AddWithValue("@ardesc", descripcion)
+            cm1.Parameters.AddWithValue("@armode", modelo)
             dr1 = cm1.ExecuteReader
             Do While dr1.Read
                 frmPrincipal.lblSelecion.Text = dr1.Item("arubic1").ToString & " | " & dr1.Item("arobse").ToString
@@ -276,8 +276,8 @@ Module Modulo
                 cm1.Parameters.AddWithValue("@desclie", codCliente)
                 cm1.Parameters.AddWithValue("@desflia", codFam)
                 dr1 = cm1.ExecuteReader
-                Dim existe_usuario = dr1.Read
-                If existe_usuario = True Then
+                Dim existe_descuento = dr1.Read
+                If existe_descuento = True Then
                     frmPrincipal.txtDescuento1.Text = dr1.Item("desdes1")
                     frmPrincipal.txtDescuento2.Text = dr1.Item("desdes2")
                     frmPrincipal.txtDescuento3.Text = dr1.Item("desdes3")
@@ -649,8 +649,8 @@ Module Modulo
             cm1.Parameters.AddWithValue("@desclie", US_CODI.ToString)
             cm1.Parameters.AddWithValue("@desflia", idflia)
             dr1 = cm1.ExecuteReader
-            Dim exis_usu = dr1.Read
-            If exis_usu = True Then US_DESTOTA = dr1.Item("DESDESC").ToString Else US_DESTOTA = ""
+            Dim existe_descuento = dr1.Read
+            If existe_descuento = True Then US_DESTOTA = dr1.Item("DESDESC").ToString Else US_DESTOTA = ""
             dr1.Close()
             If Not US_DESTOTA = "" Then
                 retorno = US_DESTOTA

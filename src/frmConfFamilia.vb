@@ -11,7 +11,7 @@ Public Class frmConfFamilia
 
             ' Runs after Inicializacion so that families just copied from the article database
             ' appear in the grid.
-            CargarGriila()
+            CargarGrilla()
 
         Catch ex As Exception
             MessageBox.Show("Error al iniciar el 'Formulario de Familias': " & ex.Message.ToString, _
@@ -28,7 +28,7 @@ Public Class frmConfFamilia
             ' until the next load.
             BorrarFamilias()
             Inicializacion()
-            CargarGriila()
+            CargarGrilla()
 
             ' The button is re-enabled on both the success and the error path, so a failure never
             ' leaves it disabled.
@@ -63,7 +63,7 @@ Public Class frmConfFamilia
                     ' Stops before the last row, which is that empty new row.
                     While x < DataGridView1.Rows.Count - 1
                         Application.DoEvents()
-                        ' Cells 0 to 2 follow the column order of the SELECT in CargarGriila.
+                        ' Cells 0 to 2 follow the column order of the SELECT in CargarGrilla.
                         Familia = DataGridView1.Rows(x).Cells(0).Value.ToString
                         Beneficio = DataGridView1.Rows(x).Cells(1).Value.ToString
                         IVA = DataGridView1.Rows(x).Cells(2).Value.ToString
@@ -86,7 +86,7 @@ Public Class frmConfFamilia
 
             End If
             ' Reloads from the table so the grid shows what was actually stored.
-            CargarGriila()
+            CargarGrilla()
             btnGrabar.Enabled = True
         Catch ex As Exception
             btnGrabar.Enabled = True
@@ -212,7 +212,7 @@ Public Class frmConfFamilia
         End Try
     End Sub
 
-    Private Sub CargarGriila()
+    Private Sub CargarGrilla()
         Dim da As New OleDbDataAdapter
 
         Try

@@ -171,7 +171,7 @@ Public Class frmDatosUsuario
     ''' <summary>
     ''' Like the four-argument overload, but it also writes US_IVA.
     ''' </summary>
-    Private Sub GrabarUsuario(ByVal p1 As String, ByVal p2 As String, ByVal p3 As String, ByVal ben As String, ByVal iva As String)
+    Private Sub GrabarUsuario(ByVal codigo As String, ByVal cuit As String, ByVal mail As String, ByVal ben As String, ByVal iva As String)
         Dim iC As New OleDbCommand
         Try
             ConectarDBUsuario()
@@ -179,14 +179,14 @@ Public Class frmDatosUsuario
             iC.CommandType = CommandType.Text
             iC.CommandText = "INSERT INTO USUARIO ( US_CODI, US_CUIT, US_MAIL, US_BENEF, US_IVA)" & _
                 " values(?,?,?,?,?)"
-            iC.Parameters.AddWithValue("@US_CODI", p1.ToString)
-            iC.Parameters.AddWithValue("@US_CUIT", p2.ToString)
-            iC.Parameters.AddWithValue("@US_MAIL", p3.ToString)
-            iC.Parameters.AddWithValue("@US_BENEF", ben.ToString)
-            iC.Parameters.AddWithValue("@US_IVA", iva.ToString)
+            iC.Parameters.AddWithValue("@US_CODI", codigo)
+            iC.Parameters.AddWithValue("@US_CUIT", cuit)
+            iC.Parameters.AddWithValue("@US_MAIL", mail)
+            iC.Parameters.AddWithValue("@US_BENEF", ben)
+            iC.Parameters.AddWithValue("@US_IVA", iva)
             iC.ExecuteNonQuery()
             ' The shared US_CODI changes only after the insert succeeds.
-            US_CODI = p1.ToString
+            US_CODI = codigo
             If cnnU.State = ConnectionState.Open Then cnnU.Close()
             ' The green or red picture shows the result of the last save attempt.
             ptbImgSi.Visible = True
@@ -234,7 +234,7 @@ Public Class frmDatosUsuario
     ''' <summary>
     ''' Like the four-argument overload, but it also writes US_IVA.
     ''' </summary>
-    Private Sub UpdateUsuario(ByVal p1 As String, ByVal p2 As String, ByVal p3 As String, ByVal ben As String, ByVal iva As String)
+    Private Sub UpdateUsuario(ByVal codigo As String, ByVal cuit As String, ByVal mail As String, ByVal ben As String, ByVal iva As String)
         Dim iC As New OleDbCommand
         Try
             ConectarDBUsuario()
@@ -243,14 +243,14 @@ Public Class frmDatosUsuario
             ' There is no WHERE clause, so every row of USUARIO is rewritten. The table is
             ' expected to hold a single user record.
             iC.CommandText = "UPDATE USUARIO SET US_CODI=?,US_CUIT=?,US_MAIL=?,US_BENEF=?,US_IVA=?"
-            iC.Parameters.AddWithValue("@US_CODI", p1.ToString)
-            iC.Parameters.AddWithValue("@US_CUIT", p2.ToString)
-            iC.Parameters.AddWithValue("@US_MAIL", p3.ToString)
-            iC.Parameters.AddWithValue("@US_BENEF", ben.ToString)
-            iC.Parameters.AddWithValue("@US_IVA", iva.ToString)
+            iC.Parameters.AddWithValue("@US_CODI", codigo)
+            iC.Parameters.AddWithValue("@US_CUIT", cuit)
+            iC.Parameters.AddWithValue("@US_MAIL", mail)
+            iC.Parameters.AddWithValue("@US_BENEF", ben)
+            iC.Parameters.AddWithValue("@US_IVA", iva)
             iC.ExecuteNonQuery()
             ' The shared US_CODI changes only after the update succeeds.
-            US_CODI = p1.ToString
+            US_CODI = codigo
             If cnnU.State = ConnectionState.Open Then cnnU.Close()
             ptbImgSi.Visible = True
             ptbImgNo.Visible = False
@@ -355,7 +355,7 @@ Public Class frmDatosUsuario
         End Try
     End Function
 
-    Private Sub UpdateUsuario(ByVal p1 As String, ByVal p2 As String, ByVal p3 As String, ByVal ben As String)
+    Private Sub UpdateUsuario(ByVal codigo As String, ByVal cuit As String, ByVal mail As String, ByVal ben As String)
         Dim iC As New OleDbCommand
         Try
             ConectarDBUsuario()
@@ -364,12 +364,12 @@ Public Class frmDatosUsuario
             ' There is no WHERE clause, so every row of USUARIO is rewritten. The table is
             ' expected to hold a single user record.
             iC.CommandText = "UPDATE USUARIO SET US_CODI=?,US_CUIT=?,US_MAIL=?,US_BENEF=?"
-            iC.Parameters.AddWithValue("@US_CODI", p1.ToString)
-            iC.Parameters.AddWithValue("@US_CUIT", p2.ToString)
-            iC.Parameters.AddWithValue("@US_MAIL", p3.ToString)
-            iC.Parameters.AddWithValue("@US_BENEF", ben.ToString)
+            iC.Parameters.AddWithValue("@US_CODI", codigo)
+            iC.Parameters.AddWithValue("@US_CUIT", cuit)
+            iC.Parameters.AddWithValue("@US_MAIL", mail)
+            iC.Parameters.AddWithValue("@US_BENEF", ben)
             iC.ExecuteNonQuery()
-            US_CODI = p1.ToString
+            US_CODI = codigo
             If cnnU.State = ConnectionState.Open Then cnnU.Close()
             ptbImgSi.Visible = True
             ptbImgNo.Visible = False
@@ -383,7 +383,7 @@ Public Class frmDatosUsuario
         End Try
     End Sub
 
-    Private Sub GrabarUsuario(ByVal p1 As String, ByVal p2 As String, ByVal p3 As String, ByVal ben As String)
+    Private Sub GrabarUsuario(ByVal codigo As String, ByVal cuit As String, ByVal mail As String, ByVal ben As String)
         Dim iC As New OleDbCommand
         Try
             ConectarDBUsuario()
@@ -391,12 +391,12 @@ Public Class frmDatosUsuario
             iC.CommandType = CommandType.Text
             iC.CommandText = "INSERT INTO USUARIO ( US_CODI, US_CUIT, US_MAIL, US_BENEF)" & _
                 " values(?,?,?,?)"
-            iC.Parameters.AddWithValue("@US_CODI", p1.ToString)
-            iC.Parameters.AddWithValue("@US_CUIT", p2.ToString)
-            iC.Parameters.AddWithValue("@US_MAIL", p3.ToString)
-            iC.Parameters.AddWithValue("@US_BENEF", ben.ToString)
+            iC.Parameters.AddWithValue("@US_CODI", codigo)
+            iC.Parameters.AddWithValue("@US_CUIT", cuit)
+            iC.Parameters.AddWithValue("@US_MAIL", mail)
+            iC.Parameters.AddWithValue("@US_BENEF", ben)
             iC.ExecuteNonQuery()
-            US_CODI = p1.ToString
+            US_CODI = codigo
             If cnnU.State = ConnectionState.Open Then cnnU.Close()
             ptbImgSi.Visible = True
             ptbImgNo.Visible = False

@@ -186,9 +186,9 @@ Partial Public Class frmPrincipal
     Private Sub PasarArti_a_XLS()
         Try
             ConectarDBArti()
-            Dim comand3 As System.Data.OleDb.OleDbCommand = cnn.CreateCommand()
+            Dim comando As System.Data.OleDb.OleDbCommand = cnn.CreateCommand()
 
-            comand3.CommandText = "SELECT iif(isnull(a.arterc),0,a.arterc) as arterc, " & _
+            comando.CommandText = "SELECT iif(isnull(a.arterc),0,a.arterc) as arterc, " & _
 "mid(iif(isnull(a.ardesc),0,a.ardesc),1,40) as ardesc, " & _
 "mid(iif(isnull(a.armode),0,a.armode),1,40) as armode, " & _
 "mid(iif(isnull(a.arobse),0,a.arobse),1,40) as arobse, " & _
@@ -197,7 +197,7 @@ Partial Public Class frmPrincipal
 "HDR=NO;DATABASE=C:\Encendido Mimerel\Encendido Mimerel\Descargas\ArticulosMimerel.xls] " & _
 " from (articulo AS a INNER JOIN familias AS f ON a.ARflia = f.faCODI) order by a.arterc asc"
 
-            Dim retorno As Integer = comand3.ExecuteNonQuery()
+            Dim retorno As Integer = comando.ExecuteNonQuery()
             MessageBox.Show(String.Format("Nº de registros exportados: {0}", retorno))
         Catch ex As Exception
             MessageBox.Show(ex.Message)

@@ -257,13 +257,13 @@ Partial Public Class frmPrincipal
                     'dv contine las Diferentes Palabras ingresadas (dv-->DecomVariables) 
                     Dim dv() As String = txtCoincidencia.Text.Split(" ")
                     If dv.Length > 1 Then
-                        For signos2 = 0 To dv.Length - 1
-                            If sql2 = "" And dv(signos2) <> "" Then
+                        For indice = 0 To dv.Length - 1
+                            If sql2 = "" And dv(indice) <> "" Then
                                 sql2 = " where (" + campo.ToString + " like ?"
-                                parametros.Add("%" + dv(signos2) + "%")
-                            ElseIf dv(signos2) <> "" Then
+                                parametros.Add("%" + dv(indice) + "%")
+                            ElseIf dv(indice) <> "" Then
                                 sql2 = sql2 + " AND " + campo.ToString + " like ?"
-                                parametros.Add("%" + dv(signos2) + "%")
+                                parametros.Add("%" + dv(indice) + "%")
                             End If
                         Next
                         sql2 = sql2 + ")  order by a.arterc asc"
@@ -283,13 +283,13 @@ Partial Public Class frmPrincipal
                     'dv contine las Diferentes Palabras ingresadas (dv-->DecomVariables) 
                     Dim dv() As String = txtCoincidencia.Text.Split(" ")
                     If dv.Length > 1 Then
-                        For signos2 = 0 To dv.Length - 1
-                            If sql2 = "" And dv(signos2) <> "" Then
+                        For indice = 0 To dv.Length - 1
+                            If sql2 = "" And dv(indice) <> "" Then
                                 sql2 = " where (" + campo.ToString + " like ?"
-                                parametros.Add("%" + dv(signos2) + "%")
-                            ElseIf dv(signos2) <> "" Then
+                                parametros.Add("%" + dv(indice) + "%")
+                            ElseIf dv(indice) <> "" Then
                                 sql2 = sql2 + " AND " + campo.ToString + " like ?"
-                                parametros.Add("%" + dv(signos2) + "%")
+                                parametros.Add("%" + dv(indice) + "%")
                             End If
                         Next
                         sql2 = sql2 + ")  order by a.arterc asc"
@@ -310,15 +310,15 @@ Partial Public Class frmPrincipal
                     'dv contine las Diferentes Palabras ingresadas (dv-->DecomVariables) 
                     Dim dv() As String = txtCoincidencia.Text.Split(" ")
                     If dv.Length > 1 Then
-                        For signos2 = 0 To dv.Length - 1
-                            If sql2 = "" And dv(signos2) <> "" Then
+                        For indice = 0 To dv.Length - 1
+                            If sql2 = "" And dv(indice) <> "" Then
                                 sql2 = " where  f.fadesc =  ? AND (" + campo.ToString + " like ?"
                                 parametros.Add(cmbFamilias.Text)
-                                parametros.Add("%" + dv(signos2) + "%")
-                            ElseIf dv(signos2) <> "" Then
+                                parametros.Add("%" + dv(indice) + "%")
+                            ElseIf dv(indice) <> "" Then
                                 sql2 = sql2 + ") and f.fadesc =  ? AND (" + campo.ToString + " like ?"
                                 parametros.Add(cmbFamilias.Text)
-                                parametros.Add("%" + dv(signos2) + "%")
+                                parametros.Add("%" + dv(indice) + "%")
                             End If
                         Next
 
@@ -372,7 +372,6 @@ Partial Public Class frmPrincipal
     End Sub
     Private Sub LeerConfig()
         Dim info As String
-        Dim datosFtp As String
         Dim largo As Long
         Dim sr As StreamReader = Nothing
         Try
@@ -401,7 +400,6 @@ Partial Public Class frmPrincipal
                 info = sr.ReadLine
                 If Mid(info, 1, 9) = "EnableSsl" Then
                     largo = info.Length()
-                    datosFtp = (Mid(info, 11, largo - 10))
                     ini_enable_ssl = System.Convert.ToBoolean(Mid(info, 11, largo - 10))
                 End If
                 info = sr.ReadLine

@@ -95,18 +95,18 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub btnDescargaimg_Click(sender As System.Object, e As System.EventArgs) Handles btnDescargaimg.Click
-        Dim Pos_X As Integer
+        Dim numeroFila As Integer
         ' The Y of the current cell address is the row index used for every cell read below.
-        Pos_X = DataGridView1.CurrentCellAddress.Y
+        numeroFila = DataGridView1.CurrentCellAddress.Y
         DataGridView1.Columns(6).Visible = True
         Try
             Application.DoEvents()
             ' Both photo names are built from column 6 as a folder and columns 0 and 1 joined as
             ' the file name. If either download or the image load fails, the no-photo image is
             ' shown instead.
-            My.Computer.Network.DownloadFile("https://fotos.example/FOTOS/" & DataGridView1(6, Pos_X).Value & "/" & DataGridView1(0, Pos_X).Value & "" & DataGridView1(1, Pos_X).Value & ".jpg", "C:\Encendido Mimerel\Encendido Mimerel\imagenes\FOTOS\" & DataGridView1(6, Pos_X).Value & "\" & DataGridView1(0, Pos_X).Value & "" & DataGridView1(1, Pos_X).Value & ".jpg")
-            My.Computer.Network.DownloadFile("https://fotos.example/FOTOS/" & DataGridView1(6, Pos_X).Value & "/" & DataGridView1(0, Pos_X).Value & "" & DataGridView1(1, Pos_X).Value & "_apli.jpg", "C:\Encendido Mimerel\Encendido Mimerel\imagenes\FOTOS\" & DataGridView1(6, Pos_X).Value & "\" & DataGridView1(0, Pos_X).Value & "" & DataGridView1(1, Pos_X).Value & "_apli.jpg")
-            ptbImagen.Image = Image.FromFile("C:\Encendido Mimerel\Encendido Mimerel\imagenes\FOTOS\" & DataGridView1(6, Pos_X).Value & "\" & DataGridView1(0, Pos_X).Value & "" & DataGridView1(1, Pos_X).Value & ".jpg")
+            My.Computer.Network.DownloadFile("https://fotos.example/FOTOS/" & DataGridView1(6, numeroFila).Value & "/" & DataGridView1(0, numeroFila).Value & "" & DataGridView1(1, numeroFila).Value & ".jpg", "C:\Encendido Mimerel\Encendido Mimerel\imagenes\FOTOS\" & DataGridView1(6, numeroFila).Value & "\" & DataGridView1(0, numeroFila).Value & "" & DataGridView1(1, numeroFila).Value & ".jpg")
+            My.Computer.Network.DownloadFile("https://fotos.example/FOTOS/" & DataGridView1(6, numeroFila).Value & "/" & DataGridView1(0, numeroFila).Value & "" & DataGridView1(1, numeroFila).Value & "_apli.jpg", "C:\Encendido Mimerel\Encendido Mimerel\imagenes\FOTOS\" & DataGridView1(6, numeroFila).Value & "\" & DataGridView1(0, numeroFila).Value & "" & DataGridView1(1, numeroFila).Value & "_apli.jpg")
+            ptbImagen.Image = Image.FromFile("C:\Encendido Mimerel\Encendido Mimerel\imagenes\FOTOS\" & DataGridView1(6, numeroFila).Value & "\" & DataGridView1(0, numeroFila).Value & "" & DataGridView1(1, numeroFila).Value & ".jpg")
             ' On both paths column 6 is hidden again and the button is disabled.
             DataGridView1.Columns(6).Visible = False
             btnDescargaimg.Enabled = False
