@@ -406,7 +406,7 @@ Module Modulo
     End Function
     Public Sub Update_item(ByVal item As Long, ByVal can As String, ByVal pu As Decimal)
         Dim cmUpdate_pedidos As New OleDbCommand
-        Dim query As String = "UPDATE Art_Pedidos SET arcant=" & can & ",artotal='" & Convert.ToDecimal(pu) * Convert.ToInt32(can) & "' where nº=" & item.ToString
+        Dim query As String = "UPDATE Art_Pedidos SET arcant=" & can & ",artotal='" & pu * Convert.ToInt32(can) & "' where nº=" & item.ToString
         Try
             ConectarDBUsuario()
             cmUpdate_pedidos.Connection = cnnU
@@ -456,7 +456,7 @@ Module Modulo
     Public Function GetColumnasSize(ByVal dg As DataGridView) As Single()
         Dim values As Single() = New Single(dg.ColumnCount - 4) {}
         For i As Integer = 0 To dg.ColumnCount - 4
-            values(i) = CSng(dg.Columns(i).Width)
+            values(i) = dg.Columns(i).Width
         Next
         Return values
     End Function
@@ -583,7 +583,7 @@ Module Modulo
         consulta_DescEspeciales = "select distinct desflia, DESDESC from descuent  where desclie=? and desflia IN (select distinct arflia from articulo)"
         ConectarDBArti()
         Dim dap As New OleDbDataAdapter(consulta_DescEspeciales, cnn)
-        dap.SelectCommand.Parameters.AddWithValue("@desclie", US_CODI.ToString)
+        dap.SelectCommand.Parameters.AddWithValue("@desclie", US_CODI)
         Dim ds As New DataSet
         Try
             dap.Fill(ds)
@@ -596,7 +596,7 @@ Module Modulo
             If ds.Tables(0).Rows.Count > 0 Then
                 query_PrecioCosto = "update articulo as up  inner join descuent as d on up.arflia=d.desflia set up.arpre1=format(up.arpre0-(up.arpre0*d.desdesc/100),'Fixed'),up.ardd=d.desdesc where d.desclie=?"
                 cm_Update_PrecioCosto.CommandText = query_PrecioCosto
-                cm_Update_PrecioCosto.Parameters.AddWithValue("@desclie", US_CODI.ToString)
+                cm_Update_PrecioCosto.Parameters.AddWithValue("@desclie", US_CODI)
                 System.Windows.Forms.Application.DoEvents()
                 cm_Update_PrecioCosto.ExecuteNonQuery()
             End If
@@ -614,12 +614,12 @@ Module Modulo
         Dim cm_Update_PrecioSug As New OleDbCommand
         Dim query_PrecioSug As String = ""
         Try
-            If Not US_BENEF.ToString = "" Then
+            If Not US_BENEF = "" Then
                 ConectarDBArti()
                 cm_Update_PrecioSug.Connection = cnn
                 cm_Update_PrecioSug.CommandType = CommandType.Text
                 If Not US_BENEF = "" And Not US_BENEF = "0" Then
-                    query_PrecioSug = "update articulo set arpre2=format(arpre1+(arpre1*" & US_BENEF.ToString.Replace(",", ".") & "/100),'Fixed')"
+                    query_PrecioSug = "update articulo set arpre2=format(arpre1+(arpre1*" & US_BENEF.Replace(",", ".") & "/100),'Fixed')"
                 Else
                     query_PrecioSug = "update articulo set arpre2=format(arpre1,'Fixed')"
                 End If
@@ -646,7 +646,7 @@ Module Modulo
             cm1.CommandType = CommandType.Text
             consulta1 = "select DESDESC from descuent  where desclie=? and desflia=?"
             cm1.CommandText = consulta1
-            cm1.Parameters.AddWithValue("@desclie", US_CODI.ToString)
+            cm1.Parameters.AddWithValue("@desclie", US_CODI)
             cm1.Parameters.AddWithValue("@desflia", idflia)
             dr1 = cm1.ExecuteReader
             Dim existe_descuento = dr1.Read

@@ -70,7 +70,7 @@ Public Class frmConfFamilia
 
                         ' Matches on description, so every stored row sharing that description
                         ' gets the same values.
-                        Query = "UPDATE FAMILIAS SET FABEN1='" & Beneficio.ToString.Replace("'", "''") & "',FAIVA='" & IVA.ToString.Replace("'", "''") & "' WHERE FADESC='" & Familia.ToString.Replace("'", "''") & "'"
+                        Query = "UPDATE FAMILIAS SET FABEN1='" & Beneficio.Replace("'", "''") & "',FAIVA='" & IVA.Replace("'", "''") & "' WHERE FADESC='" & Familia.Replace("'", "''") & "'"
                         ' Rows are saved one at a time with no transaction. An error stops the
                         ' loop with earlier rows already stored.
                         UpdateFamilias(Query)
@@ -173,7 +173,7 @@ Public Class frmConfFamilia
                 _cmd.Connection = cnnU
                 _cmd.CommandType = CommandType.Text
                 _cmd.CommandText = "select FADESC from FAMILIAS where FADESC=?"
-                _cmd.Parameters.AddWithValue("?", Familia.ToString)
+                _cmd.Parameters.AddWithValue("?", Familia)
 
                 _drArch = _cmd.ExecuteReader
 
@@ -199,8 +199,8 @@ Public Class frmConfFamilia
             _cmd.CommandType = CommandType.Text
             ' New families start with margin 0 and VAT 0.
             _cmd.CommandText = "insert into FAMILIAS (FACODI,FADESC,FABEN1,FAIVA) values (?,?,0,0)"
-            _cmd.Parameters.AddWithValue("?", CodFamilia.ToString)
-            _cmd.Parameters.AddWithValue("?", Familia.ToString)
+            _cmd.Parameters.AddWithValue("?", CodFamilia)
+            _cmd.Parameters.AddWithValue("?", Familia)
 
             Application.DoEvents()
             _cmd.ExecuteNonQuery()
@@ -252,8 +252,8 @@ Public Class frmConfFamilia
                 cmd.Connection = cnnU
                 cmd.CommandType = CommandType.Text
                 cmd.CommandText = "UPDATE FAMILIAS SET FABEN1=? WHERE FADESC=?"
-                cmd.Parameters.AddWithValue("?", ben1.ToString)
-                cmd.Parameters.AddWithValue("?", familia.ToString)
+                cmd.Parameters.AddWithValue("?", ben1)
+                cmd.Parameters.AddWithValue("?", familia)
                 cmd.ExecuteNonQuery()
 
                 If cnnU.State = ConnectionState.Open Then cnnU.Close()
@@ -385,7 +385,7 @@ Public Class frmConfFamilia
 
                 _cmd.Connection = cnnU
                 _cmd.CommandType = CommandType.Text
-                _cmd.CommandText = "select FACODI from FAMILIAS where FACODI=" & idF.ToString & ""
+                _cmd.CommandText = "select FACODI from FAMILIAS where FACODI=" & idF
                 Application.DoEvents()
                 _drArch = _cmd.ExecuteReader
 
@@ -410,8 +410,8 @@ Public Class frmConfFamilia
 
             _cmd.Connection = cnnU
             _cmd.CommandType = CommandType.Text
-            _cmd.CommandText = "update FAMILIAS set FADESC=? where FACODI=" & CodFamilia.ToString & ""
-            _cmd.Parameters.AddWithValue("?", Familia.ToString)
+            _cmd.CommandText = "update FAMILIAS set FADESC=? where FACODI=" & CodFamilia
+            _cmd.Parameters.AddWithValue("?", Familia)
             Application.DoEvents()
             _cmd.ExecuteNonQuery()
 

@@ -27,7 +27,7 @@ Public Class frmDatosUsuario
     Private Sub txtCodCliente_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCodCliente.KeyPress
         Try
             ' Enter or Tab runs validation. Any other key falls through to the digit filter below.
-            If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Then
+            If e.KeyChar = ControlChars.Cr Or e.KeyChar = ControlChars.Tab Then
                 ' Empty or non-numeric text leaves the current enabled state as it is.
                 If (txtCodCliente.Text.Trim <> String.Empty) And (IsNumeric(txtCodCliente.Text.Trim)) Then
                     If ValidarCodiCliente(txtCodCliente.Text) = False Then
@@ -64,7 +64,7 @@ Public Class frmDatosUsuario
 
     Private Sub txtCuitCliente_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCuitCliente.KeyPress
         Try
-            If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Then
+            If e.KeyChar = ControlChars.Cr Or e.KeyChar = ControlChars.Tab Then
                 ' The code is checked again because it can be edited after CUIT was enabled. The
                 ' pair query then rejects a code that no longer matches.
                 If (txtCodCliente.Text.Trim <> String.Empty) And _
@@ -305,7 +305,7 @@ Public Class frmDatosUsuario
             iC.CommandType = CommandType.Text
             iC.CommandText = "select clcodi,clrazo from clientes where clcodi=?"
             ' CDec throws on non-numeric text. The Catch turns that into False.
-            iC.Parameters.AddWithValue("@clcodi", CDec(codi.ToString))
+            iC.Parameters.AddWithValue("@clcodi", CDec(codi))
             Dim iDr As OleDbDataReader = iC.ExecuteReader
             If iDr.Read Then
                 ' The client name appears next to the code as confirmation.
@@ -336,8 +336,8 @@ Public Class frmDatosUsuario
             iC.Connection = cnn
             iC.CommandType = CommandType.Text
             iC.CommandText = "select clcodi from clientes where clcodi=? and clcuit=?"
-            iC.Parameters.AddWithValue("@clcodi", CDec(codi.ToString))
-            iC.Parameters.AddWithValue("@clcuit", CDec(cuit.ToString))
+            iC.Parameters.AddWithValue("@clcodi", CDec(codi))
+            iC.Parameters.AddWithValue("@clcuit", CDec(cuit))
             Dim iDr As OleDbDataReader = iC.ExecuteReader
             If iDr.Read Then
                 ExisteCuit_Cliente = True

@@ -123,9 +123,9 @@ Partial Public Class frmPrincipal
                 ' count as newer.
                 retorno = response.LastModified.ToString("dd/MM/yyyy")
             End Using
-            Return retorno.ToString
+            Return retorno
         Catch e As Exception
-            Return retorno.ToString
+            Return retorno
         End Try
     End Function
 
@@ -146,9 +146,8 @@ Partial Public Class frmPrincipal
 
     Private Sub btnActualizarP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnActualizarP.Click
         Try
-            Dim ctrl_calc As MsgBoxResult = MessageBox.Show("¿Está de acuerdo en seguir adelante?, El proceso puede durar unos segundos...", "Se va a recalcular los Precios de Lista vigentes...", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            Dim ctrl_calc As DialogResult = MessageBox.Show("¿Está de acuerdo en seguir adelante?, El proceso puede durar unos segundos...", "Se va a recalcular los Precios de Lista vigentes...", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
-            ' MsgBoxResult.Yes and DialogResult.Yes have the same value, so this comparison holds.
             If ctrl_calc = Windows.Forms.DialogResult.Yes Then
                 Call Update_Precios_Gral()
             End If

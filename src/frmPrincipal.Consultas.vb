@@ -253,24 +253,24 @@ Partial Public Class frmPrincipal
                     sql2 = " order by a.arterc asc"
                 Else
                     campo = "a.ARTERC&a.ARDESC&a.ARMODE"
-                    valor = CStr(txtCoincidencia.Text)
+                    valor = txtCoincidencia.Text
                     'dv contine las Diferentes Palabras ingresadas (dv-->DecomVariables) 
                     Dim dv() As String = txtCoincidencia.Text.Split(" ")
                     If dv.Length > 1 Then
                         For indice = 0 To dv.Length - 1
                             If sql2 = "" And dv(indice) <> "" Then
-                                sql2 = " where (" + campo.ToString + " like ?"
+                                sql2 = " where (" + campo + " like ?"
                                 parametros.Add("%" + dv(indice) + "%")
                             ElseIf dv(indice) <> "" Then
-                                sql2 = sql2 + " AND " + campo.ToString + " like ?"
+                                sql2 = sql2 + " AND " + campo + " like ?"
                                 parametros.Add("%" + dv(indice) + "%")
                             End If
                         Next
                         sql2 = sql2 + ")  order by a.arterc asc"
                     Else
-                        valor = CStr(txtCoincidencia.Text)
-                        sql2 = " where " + campo.ToString + " like ? order by a.arterc asc"
-                        parametros.Add("%" + valor.ToString + "%")
+                        valor = txtCoincidencia.Text
+                        sql2 = " where " + campo + " like ? order by a.arterc asc"
+                        parametros.Add("%" + valor + "%")
                     End If
                 End If
             ElseIf cmbFamilias.Text = "Todas las Fábricas" Then
@@ -279,24 +279,24 @@ Partial Public Class frmPrincipal
                     sql2 = " order by a.arterc asc"
                 Else
                     campo = "a.ARTERC&a.ARDESC&a.ARMODE"
-                    valor = CStr(txtCoincidencia.Text)
+                    valor = txtCoincidencia.Text
                     'dv contine las Diferentes Palabras ingresadas (dv-->DecomVariables) 
                     Dim dv() As String = txtCoincidencia.Text.Split(" ")
                     If dv.Length > 1 Then
                         For indice = 0 To dv.Length - 1
                             If sql2 = "" And dv(indice) <> "" Then
-                                sql2 = " where (" + campo.ToString + " like ?"
+                                sql2 = " where (" + campo + " like ?"
                                 parametros.Add("%" + dv(indice) + "%")
                             ElseIf dv(indice) <> "" Then
-                                sql2 = sql2 + " AND " + campo.ToString + " like ?"
+                                sql2 = sql2 + " AND " + campo + " like ?"
                                 parametros.Add("%" + dv(indice) + "%")
                             End If
                         Next
                         sql2 = sql2 + ")  order by a.arterc asc"
                     Else
-                        valor = CStr(txtCoincidencia.Text)
-                        sql2 = " where " + campo.ToString + " like ? order by a.arterc asc"
-                        parametros.Add("%" + valor.ToString + "%")
+                        valor = txtCoincidencia.Text
+                        sql2 = " where " + campo + " like ? order by a.arterc asc"
+                        parametros.Add("%" + valor + "%")
                     End If
                 End If
 
@@ -306,17 +306,17 @@ Partial Public Class frmPrincipal
                     parametros.Add(cmbFamilias.Text)
                 Else
                     campo = "a.ARTERC&a.ARDESC&a.ARMODE"
-                    valor = CStr(txtCoincidencia.Text)
+                    valor = txtCoincidencia.Text
                     'dv contine las Diferentes Palabras ingresadas (dv-->DecomVariables) 
                     Dim dv() As String = txtCoincidencia.Text.Split(" ")
                     If dv.Length > 1 Then
                         For indice = 0 To dv.Length - 1
                             If sql2 = "" And dv(indice) <> "" Then
-                                sql2 = " where  f.fadesc =  ? AND (" + campo.ToString + " like ?"
+                                sql2 = " where  f.fadesc =  ? AND (" + campo + " like ?"
                                 parametros.Add(cmbFamilias.Text)
                                 parametros.Add("%" + dv(indice) + "%")
                             ElseIf dv(indice) <> "" Then
-                                sql2 = sql2 + ") and f.fadesc =  ? AND (" + campo.ToString + " like ?"
+                                sql2 = sql2 + ") and f.fadesc =  ? AND (" + campo + " like ?"
                                 parametros.Add(cmbFamilias.Text)
                                 parametros.Add("%" + dv(indice) + "%")
                             End If
@@ -324,10 +324,10 @@ Partial Public Class frmPrincipal
 
                         sql2 = sql2 + ")  order by a.arterc asc"
                     Else
-                        valor = CStr(txtCoincidencia.Text)
-                        sql2 = " where (f.fadesc = ?) AND (" + campo.ToString + " like ?) order by a.arterc asc"
+                        valor = txtCoincidencia.Text
+                        sql2 = " where (f.fadesc = ?) AND (" + campo + " like ?) order by a.arterc asc"
                         parametros.Add(cmbFamilias.Text)
-                        parametros.Add("%" + valor.ToString + "%")
+                        parametros.Add("%" + valor + "%")
                     End If
                 End If
             End If

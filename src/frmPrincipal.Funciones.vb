@@ -342,9 +342,9 @@ Partial Public Class frmPrincipal
             ' OleDb binds ? placeholders by position, not by name, so the AddWithValue calls must
             ' keep the order of the column list.
             Cmm.CommandText = "INSERT INTO Art_Pedidos ( ARTERC, ARMARC, ARDESC, ARNN, ARCANT, ARTOTAL )  values(?,?,?,?,?,?)"
-            Cmm.Parameters.AddWithValue("@arterc", cod.ToString)
-            Cmm.Parameters.AddWithValue("@armarc", mar.ToString)
-            Cmm.Parameters.AddWithValue("@ardesc", des.ToString)
+            Cmm.Parameters.AddWithValue("@arterc", cod)
+            Cmm.Parameters.AddWithValue("@armarc", mar)
+            Cmm.Parameters.AddWithValue("@ardesc", des)
             Cmm.Parameters.AddWithValue("@arnn", pun.ToString)
             Cmm.Parameters.AddWithValue("@arcant", Cantidad)
             Cmm.Parameters.AddWithValue("@artotal", pt.ToString)
@@ -368,7 +368,7 @@ Partial Public Class frmPrincipal
         Dim Cmm As New OleDbCommand
         ' This runs outside the Try, so a non-numeric quantity throws a plain conversion error
         ' before any connection opens. Example: pu 12.50 and can "3" give total "37.50".
-        Dim total As String = (Convert.ToDecimal(pu) * Convert.ToInt32(can)).ToString
+        Dim total As String = (pu * Convert.ToInt32(can)).ToString
         ' Only the row number is concatenated, and it is a Long, so only digits reach the SQL
         ' text. Quantity and total go in as parameters.
         Dim sql As String = "UPDATE Art_Pedidos SET arcant=?,artotal=? where nº=" & item.ToString
@@ -410,9 +410,9 @@ Partial Public Class frmPrincipal
         ImagenLogo.ScaleAbsoluteWidth(175)
         ImagenLogo.ScaleAbsoluteHeight(55)
 
-        Dim encabezado As New iTextSharp.text.Paragraph("Reporte de Pedido. Código Cliente " & US_CODI, New iTextSharp.text.Font(If(Me.Font.Name = "Tahoma", -1, 0), 14, If(Me.Font.Bold = True, -1, 0)))
-        Dim FechaPedido As New iTextSharp.text.Phrase("Realizado la fecha : " & Now, New iTextSharp.text.Font(If(Me.Font.Name = "Tahoma", -1, 0), 10, If(Me.Font.Bold = True, -1, 0)))
-        Dim FuentePdf As New iTextSharp.text.Font(If(Me.Font.Name = "Tahoma", -1, 0), 8, If(Me.Font.Italic = True, -1, 0))
+        Dim encabezado As New iTextSharp.text.Paragraph("Reporte de Pedido. Código Cliente " & US_CODI, New iTextSharp.text.Font(If(Me.Font.Name = "Tahoma", iTextSharp.text.Font.UNDEFINED, iTextSharp.text.Font.COURIER), 14, If(Me.Font.Bold = True, iTextSharp.text.Font.UNDEFINED, iTextSharp.text.Font.NORMAL)))
+        Dim FechaPedido As New iTextSharp.text.Phrase("Realizado la fecha : " & Now, New iTextSharp.text.Font(If(Me.Font.Name = "Tahoma", iTextSharp.text.Font.UNDEFINED, iTextSharp.text.Font.COURIER), 10, If(Me.Font.Bold = True, iTextSharp.text.Font.UNDEFINED, iTextSharp.text.Font.NORMAL)))
+        Dim FuentePdf As New iTextSharp.text.Font(If(Me.Font.Name = "Tahoma", iTextSharp.text.Font.UNDEFINED, iTextSharp.text.Font.COURIER), 8, If(Me.Font.Italic = True, iTextSharp.text.Font.UNDEFINED, iTextSharp.text.Font.NORMAL))
 
         For B As Integer = 0 To gridPedidos.ColumnCount - 1
             ' Columns 0 and 4 are skipped here and in the row loop alike, so header cells and data
@@ -457,12 +457,12 @@ Partial Public Class frmPrincipal
         'Obtengo las columnas del DataGridView
         Dim values As Single() = New Single(dg.ColumnCount - 3) {}
         'Asigno el tamaño por defecto a las columnas del grid a la tabla PDF
-        values(0) = CSng(95)
-        values(1) = CSng(95)
-        values(2) = CSng(500)
-        values(3) = CSng(145)
-        values(4) = CSng(95)
-        values(5) = CSng(95)
+        values(0) = 95
+        values(1) = 95
+        values(2) = 500
+        values(3) = 145
+        values(4) = 95
+        values(5) = 95
         Return values
     End Function
 

@@ -173,7 +173,7 @@ Partial Public Class frmPrincipal
                 cmd.CommandText = sel
                 ' OleDb binds ? parameters by position, not by name. The order of AddWithValue
                 ' calls must match the order of the ? marks.
-                cmd.Parameters.AddWithValue("?", pCod.ToString)
+                cmd.Parameters.AddWithValue("?", pCod)
                 Reader = cmd.ExecuteReader()
                 If Reader.Read() Then
                     _resultado = True
@@ -206,7 +206,7 @@ Partial Public Class frmPrincipal
                 cmd.CommandText = "UPDATE Art_Pedidos " & _
                                   "SET ARNN='" & pun.ToString & "', ARCANT=" & Cantidad & ", ARTOTAL='" & pt.ToString & "' " & _
                                   " WHERE ARTERC=?"
-                cmd.Parameters.AddWithValue("?", cod.ToString)
+                cmd.Parameters.AddWithValue("?", cod)
                 cmd.ExecuteNonQuery()
                 If cnnU.State = ConnectionState.Open Then
                     cnnU.Close()
