@@ -61,7 +61,6 @@ Partial Public Class frmPrincipal
         ' Pending window messages are processed before the modal dialog blocks this form.
         System.Windows.Forms.Application.DoEvents()
         frmConfFamilia.ShowDialog()
-        Return
     End Sub
 
     Private Sub BuscarActualizacionDisponible()
